@@ -292,7 +292,7 @@ Public Class Form1
     ''' Saved collapse state, applied once in Form1_Load. showSettings starts True because the
     ''' designer layout is the expanded one.
     ''' </summary>
-    Dim showSettingsLast As Boolean
+    Dim showSettingsLast As Boolean = True
     ''' <summary>
     ''' Fallbacks that TextBox_Leave restores when a box holds zero, a negative number or no number.
     ''' </summary>

@@ -1,0 +1,69 @@
+Imports System.IO
+Imports System.Reflection
+
+''' <summary>
+''' Starts Form1 the way the program does (My.Application's OnCreateMainForm, then Show), with
+''' appdata pointed at a temporary folder of the test's own, and reaches the form's private parts
+''' by reflection. Dispose closes the form and removes the folder.
+''' </summary>
+Public Class FormHost
+    Implements IDisposable
+
+    Const Flags As BindingFlags = BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic
+    Public ReadOnly AppData As String = Path.Combine(Path.GetTempPath(), "timerduo-" & Path.GetRandomFileName())
+    Public Form As TimerDuo.Form1
+
+    Public Sub New()
+        Directory.CreateDirectory(AppData)
+        Environment.SetEnvironmentVariable("appdata", AppData)
+    End Sub
+
+    Public Function Start(ParamArray args As String()) As TimerDuo.Form1
+        Dim app = TimerDuo.My.MyProject.Application
+        app.GetType().GetProperty("InternalCommandLine", Flags).SetValue(app, New ObjectModel.ReadOnlyCollection(Of String)(args))
+        app.GetType().GetMethod("OnCreateMainForm", Flags).Invoke(app, Nothing)
+        Form = app.GetType().GetProperty("MainForm", Flags).GetValue(app)
+        Form.Show()
+        Application.DoEvents()
+        Return Form
+    End Function
+
+    ''' <summary>Closes the form as the user does (settings are written) and starts it again.</summary>
+    Public Function Restart(ParamArray args As String()) As TimerDuo.Form1
+        Form.Close()
+        Return Start(args)
+    End Function
+
+    Public ReadOnly Property SettingsFile As String
+        Get
+            Return Path.Combine(AppData, "ContosoSoftware", "EasyWorkTimer.cfg")
+        End Get
+    End Property
+
+    Public Function Value(name As String) As Object
+        Dim f = GetType(TimerDuo.Form1).GetField(name, Flags)
+        If f IsNot Nothing Then Return f.GetValue(Form)
+        Return GetType(TimerDuo.Form1).GetProperty(name, Flags).GetValue(Form)
+    End Function
+
+    Public Sub SetValue(name As String, v As Object)
+        GetType(TimerDuo.Form1).GetField(name, Flags).SetValue(Form, v)
+    End Sub
+
+    ''' <summary>Raises an event through the object that raises it, e.g. Raise(timer, "OnTick").</summary>
+    Public Shared Sub Raise(target As Object, method As String, Optional e As EventArgs = Nothing)
+        target.GetType().GetMethod(method, Flags).Invoke(target, {If(e, EventArgs.Empty)})
+        Application.DoEvents()
+    End Sub
+
+    Public Sub Tick(timerName As String, Optional times As Integer = 1)
+        For i = 1 To times
+            Raise(Value(timerName), "OnTick")
+        Next
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        If Form IsNot Nothing AndAlso Not Form.IsDisposed Then Form.Close()
+        Directory.Delete(AppData, True)
+    End Sub
+End Class
