@@ -1,5 +1,6 @@
 Imports System.IO
 Imports System.Reflection
+Imports System.Runtime.InteropServices
 
 ''' <summary>
 ''' Starts Form1 the way the program does (My.Application's OnCreateMainForm, then Show), with
@@ -61,6 +62,28 @@ Public Class FormHost
             Raise(Value(timerName), "OnTick")
         Next
     End Sub
+
+    <DllImport("libc")> Shared Function dup(fd As Integer) As Integer : End Function
+    <DllImport("libc")> Shared Function dup2(fd As Integer, fd2 As Integer) As Integer : End Function
+
+    ''' <summary>
+    ''' Runs the action with the process's standard output going to a file, and returns what was
+    ''' written there: the lines of the stand-ins, managed and native alike.
+    ''' </summary>
+    Public Function Output(action As Action) As String
+        Dim file = Path.Combine(AppData, "stdout.txt")
+        Dim saved = dup(1)
+        Using fs As New FileStream(file, FileMode.Create)
+            dup2(fs.SafeFileHandle.DangerousGetHandle().ToInt32(), 1)
+            Try
+                action()
+            Finally
+                Console.Out.Flush()
+                dup2(saved, 1)
+            End Try
+        End Using
+        Return IO.File.ReadAllText(file)
+    End Function
 
     Public Sub Dispose() Implements IDisposable.Dispose
         If Form IsNot Nothing AndAlso Not Form.IsDisposed Then Form.Close()
