@@ -35,11 +35,19 @@ Public Class FormHost
         Return Start(args)
     End Function
 
+    ''' <summary>The settings file that the form wrote under appdata.</summary>
     Public ReadOnly Property SettingsFile As String
         Get
-            Return Path.Combine(AppData, "ContosoSoftware", "EasyWorkTimer.cfg")
+            Return Directory.GetFiles(AppData, "*.cfg", SearchOption.AllDirectories).Single()
         End Get
     End Property
+
+    ''' <summary>Changes the value line that follows the key line in the settings file.</summary>
+    Public Sub SetSetting(key As String, value As String)
+        Dim lines = File.ReadAllLines(SettingsFile)
+        lines(Array.IndexOf(lines, key) + 1) = value
+        File.WriteAllLines(SettingsFile, lines)
+    End Sub
 
     Public Function Value(name As String) As Object
         Dim f = GetType(TimerDuo.Form1).GetField(name, Flags)
@@ -87,6 +95,7 @@ Public Class FormHost
 
     Public Sub Dispose() Implements IDisposable.Dispose
         If Form IsNot Nothing AndAlso Not Form.IsDisposed Then Form.Close()
+        Threading.Thread.CurrentThread.CurrentUICulture = Globalization.CultureInfo.InvariantCulture
         Directory.Delete(AppData, True)
     End Sub
 End Class
