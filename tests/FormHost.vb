@@ -71,6 +71,30 @@ Public Class FormHost
         Next
     End Sub
 
+    ''' <summary>Types a value into a time box and presses Enter there.</summary>
+    Public Shared Sub Enter(box As TextBox, text As String)
+        box.Text = text
+        Raise(box, "OnKeyDown", New KeyEventArgs(Keys.Enter))
+    End Sub
+
+    ''' <summary>Holds a modifier key down with xdotool, as a person would, while the action runs.</summary>
+    Public Sub Holding(key As String, action As Action)
+        Xdotool("windowfocus " & Form.Handle.ToString() & " keydown " & key)
+        Try
+            action()
+        Finally
+            Xdotool("keyup " & key)
+        End Try
+    End Sub
+
+    Private Shared Sub Xdotool(args As String)
+        Diagnostics.Process.Start("xdotool", args).WaitForExit()
+        For i = 1 To 10
+            Application.DoEvents()
+            Threading.Thread.Sleep(20)
+        Next
+    End Sub
+
     <DllImport("libc")> Shared Function dup(fd As Integer) As Integer : End Function
     <DllImport("libc")> Shared Function dup2(fd As Integer, fd2 As Integer) As Integer : End Function
 
