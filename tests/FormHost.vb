@@ -87,8 +87,13 @@ Public Class FormHost
         End Try
     End Sub
 
-    Private Shared Sub Xdotool(args As String)
+    Public Shared Sub Xdotool(args As String)
         Diagnostics.Process.Start("xdotool", args).WaitForExit()
+        Pump()
+    End Sub
+
+    ''' <summary>Lets the window manager and the form handle what is pending.</summary>
+    Public Shared Sub Pump()
         For i = 1 To 10
             Application.DoEvents()
             Threading.Thread.Sleep(20)
