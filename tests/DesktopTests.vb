@@ -2,49 +2,48 @@ Imports Microsoft.Win32
 Imports Microsoft.WindowsAPICodePack.Taskbar
 
 Public Class DesktopTests
-    Implements IDisposable
-    ReadOnly host As New FormHost
+    Inherits FormHost
 
     <Fact>
     Public Sub TrayHidesTheMinimizedWindowAndClicksRestoreIt()
-        Dim form = host.Start()
-        Dim tray = host.Value("notifyIcon")
+        Dim form = Start()
+        Dim tray = Value("notifyIcon")
         Dim click = New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0)
         Dim minimize = "search --name ""Easy Timer"" windowminimize %@"
-        FormHost.Xdotool(minimize)
+        Xdotool(minimize)
         Assert.Equal(FormWindowState.Minimized, form.WindowState)
         Assert.True(form.ShowInTaskbar)
-        FormHost.Raise(tray, "OnBalloonTipClicked")
-        FormHost.Pump()
+        Raise(tray, "OnBalloonTipClicked")
+        Pump()
         Assert.Equal(FormWindowState.Normal, form.WindowState)
-        host.Holding("shift", Sub() FormHost.Raise(tray, "OnBalloonTipClicked"))
+        Holding("shift", Sub() Raise(tray, "OnBalloonTipClicked"))
         Assert.Equal("10' Pause  -  Easy Timer", form.Text)
 
-        FormHost.Xdotool(minimize)
+        Xdotool(minimize)
         form.CheckBoxMinToNotifArea.Checked = True
-        Assert.Contains("taskbar: buttons added", host.Output(Sub() FormHost.Raise(tray, "OnMouseClick", click)))
-        FormHost.Pump()
+        Assert.Contains("taskbar: buttons added", Output(Sub() Raise(tray, "OnMouseClick", click)))
+        Pump()
         Assert.Equal(FormWindowState.Normal, form.WindowState)
         Assert.True(form.ShowInTaskbar)
-        FormHost.Raise(tray, "OnMouseClick", click)
-        FormHost.Pump()
+        Raise(tray, "OnMouseClick", click)
+        Pump()
         Assert.False(form.ShowInTaskbar)
     End Sub
 
     <Fact>
     Public Sub TaskbarProgressFollowsTheCaption()
-        Dim form = host.Start()
+        Dim form = Start()
         Assert.Equal("taskbar: progress state Normal" & vbLf & "taskbar: progress 39 of 40" & vbLf,
-                     host.Output(Sub() host.Tick("MainTimer")))
-        Assert.Contains("state Paused" & vbLf & "taskbar: progress 5 of 5", host.Output(Sub() form.ButtonResetPause.PerformClick()))
-        Assert.EndsWith("state NoProgress" & vbLf, host.Output(Sub() form.RadioButtonOff.PerformClick()))
+                     Output(Sub() Tick("MainTimer")))
+        Assert.Contains("state Paused" & vbLf & "taskbar: progress 5 of 5", Output(Sub() form.ButtonResetPause.PerformClick()))
+        Assert.EndsWith("state NoProgress" & vbLf, Output(Sub() form.RadioButtonOff.PerformClick()))
         form.RadioButtonOn.PerformClick()
-        Assert.Equal("taskbar: progress state NoProgress" & vbLf, host.Output(Sub() form.CheckBoxTaskBarProgress.Checked = False))
-        Assert.Equal("", host.Output(Sub() host.Tick("MainTimer")))
+        Assert.Equal("taskbar: progress state NoProgress" & vbLf, Output(Sub() form.CheckBoxTaskBarProgress.Checked = False))
+        Assert.Equal("", Output(Sub() Tick("MainTimer")))
     End Sub
 
     Private Sub ClickThumbnail(name As String)
-        Dim button As ThumbnailToolBarButton = host.Value(name)
+        Dim button As ThumbnailToolBarButton = Value(name)
         Dim handler = DirectCast(GetType(ThumbnailToolBarButton).GetField("ClickEvent", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(button), [Delegate])
         handler.DynamicInvoke(button, New ThumbnailButtonClickedEventArgs)
         Application.DoEvents()
@@ -52,10 +51,10 @@ Public Class DesktopTests
 
     <Fact>
     Public Sub ThumbnailButtonsRestartToggleAndJump()
-        Dim form = host.Start()
-        Dim prev As ThumbnailToolBarButton = host.Value("ToolBarPrev")
-        Dim play As ThumbnailToolBarButton = host.Value("ToolBarPlay")
-        host.Tick("MainTimer", 3)
+        Dim form = Start()
+        Dim prev As ThumbnailToolBarButton = Value("ToolBarPrev")
+        Dim play As ThumbnailToolBarButton = Value("ToolBarPlay")
+        Tick("MainTimer", 3)
         ClickThumbnail("ToolBarPrev")
         Assert.Equal("40' Work  -  Easy Timer", form.Text)
         ClickThumbnail("ToolBarNext")
@@ -73,34 +72,34 @@ Public Class DesktopTests
 
     <Fact>
     Public Sub SettingsFileIsWrittenOnCloseAndReadBack()
-        Dim form = host.Start()
+        Dim form = Start()
         form.TextBoxWork.Text = "25"
         form.CheckBoxRepeat.Checked = False
         form.ComboBoxPauseType.SelectedIndex = 2
-        form = host.Restart()
+        form = Restart()
         Assert.Equal("25", form.TextBoxWork.Text)
         Assert.False(form.CheckBoxRepeat.Checked)
         Assert.Equal(2, form.ComboBoxPauseType.SelectedIndex)
         Assert.Equal("25' Work  -  Easy Timer", form.Text)
 
         form.TextBoxWork.Text = "30"
-        host.Holding("shift", Sub() form.Close())
-        Assert.Equal("25", host.Start().TextBoxWork.Text)
+        Holding("shift", Sub() form.Close())
+        Assert.Equal("25", Start().TextBoxWork.Text)
     End Sub
 
     <Theory>
     <InlineData("[EasyWorkTimer]", "0.9")>
     <InlineData("[ShowSettings]", Nothing)>
     Public Sub AnotherVersionOrABrokenFileGivesTheDefaults(key As String, value As String)
-        Dim form = host.Start()
+        Dim form = Start()
         form.TextBoxWork.Text = "25"
         form.Close()
         If value Is Nothing Then
-            IO.File.WriteAllLines(host.SettingsFile, IO.File.ReadAllLines(host.SettingsFile).Where(Function(l) l <> "True" And l <> "False"))
+            IO.File.WriteAllLines(SettingsFile, IO.File.ReadAllLines(SettingsFile).Where(Function(l) l <> "True" And l <> "False"))
         Else
-            host.SetSetting(key, value)
+            SetSetting(key, value)
         End If
-        Assert.Equal("40", host.Start().TextBoxWork.Text)
+        Assert.Equal("40", Start().TextBoxWork.Text)
     End Sub
 
     <Fact>
@@ -111,12 +110,12 @@ Public Class DesktopTests
         BitConverter.GetBytes(400).CopyTo(font, 16)
         Registry.SetValue(metrics, "IconFont", font)
         Try
-            Dim form = host.Start()
+            Dim form = Start()
             Assert.False(form.CheckBoxIconFontIsBold.Checked)
             Assert.False(form.CheckBoxRunAtStartup.Checked)
             form.CheckBoxIconFontIsBold.Checked = True
             form.CheckBoxRunAtStartup.Checked = True
-            form = host.Restart()
+            form = Restart()
             Dim written As Byte() = Registry.GetValue(metrics, "IconFont", Nothing)
             Assert.Equal(700, BitConverter.ToInt32(written, 16))
             Assert.Equal(5, written(26))
@@ -135,36 +134,32 @@ Public Class DesktopTests
 
     <Fact>
     Public Sub MinimizedArgumentStartsMinimized()
-        Assert.Equal(FormWindowState.Minimized, host.Start("/Minimized").WindowState)
+        Assert.Equal(FormWindowState.Minimized, Start("/Minimized").WindowState)
     End Sub
 
     <Fact>
     Public Sub DonateExtendsHomeAndBothCarryTheLanguage()
-        Dim form = host.Start()
+        Dim form = Start()
         Dim home As String = form.LinkLabelHome.Links(0).LinkData
         Dim donate As String = form.LinkLabelDonate.Links(0).LinkData
         Assert.StartsWith(home, donate)
         Assert.True(donate.Length > home.Length)
-        FormHost.Raise(form.LinkLabelHome, "OnLinkClicked", New LinkLabelLinkClickedEventArgs(form.LinkLabelHome.Links(0)))
+        Raise(form.LinkLabelHome, "OnLinkClicked", New LinkLabelLinkClickedEventArgs(form.LinkLabelHome.Links(0)))
 
         form.ComboIdiomsList.SelectedItem = "Italiano"
-        FormHost.Raise(form.ComboIdiomsList, "OnDropDownClosed")
+        Raise(form.ComboIdiomsList, "OnDropDownClosed")
         Assert.Equal(home & "/it", form.LinkLabelHome.Links(0).LinkData)
         Assert.StartsWith(home & "/it", CStr(form.LinkLabelDonate.Links(0).LinkData))
     End Sub
 
     <Fact>
     Public Sub ScreenSaverOnPauseReachesTheDesktopAfterTheDelay()
-        host.Start().Close()
-        host.SetSetting("[CheckBoxScreenSaver]", "True")
-        host.SetSetting("[TextBoxLockDelay]", "2")
-        Dim form = host.Start()
+        Start().Close()
+        SetSetting("[CheckBoxScreenSaver]", "True")
+        SetSetting("[TextBoxLockDelay]", "2")
+        Dim form = Start()
         form.ButtonResetPause.PerformClick()
-        Assert.Equal("", host.Output(Sub() host.Tick("PauseActionTimer")))
-        Assert.Contains("SendMessage message 0x112 wParam 0xF140", host.Output(Sub() host.Tick("PauseActionTimer")))
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        host.Dispose()
+        Assert.Equal("", Output(Sub() Tick("PauseActionTimer")))
+        Assert.Contains("SendMessage message 0x112 wParam 0xF140", Output(Sub() Tick("PauseActionTimer")))
     End Sub
 End Class

@@ -3,9 +3,10 @@ Imports System.Reflection
 Imports System.Runtime.InteropServices
 
 ''' <summary>
-''' Starts Form1 the way the program does (My.Application's OnCreateMainForm, then Show), with
-''' appdata pointed at a temporary folder of the test's own, and reaches the form's private parts
-''' by reflection. Dispose closes the form and removes the folder.
+''' Base of the test classes, one instance a test. It starts Form1 the way the program does
+''' (My.Application's OnCreateMainForm, then Show), with appdata pointed at a temporary folder of
+''' the test's own, and reaches the form's private parts by reflection. Dispose closes the form and
+''' removes the folder.
 ''' </summary>
 Public Class FormHost
     Implements IDisposable

@@ -1,34 +1,33 @@
 Public Class PauseActionTests
-    Implements IDisposable
-    ReadOnly host As New FormHost
+    Inherits FormHost
 
     <Fact>
     Public Sub LockRunsOnTheLastTickOfTheDelay()
-        Dim form = host.Start()
+        Dim form = Start()
         form.CheckBoxLock.Checked = True
         form.TextBoxLockDelay.Text = "3"
         form.ButtonResetPause.PerformClick()
-        Dim timer As Timer = host.Value("PauseActionTimer")
-        Assert.Equal("", host.Output(Sub() host.Tick("PauseActionTimer", 2)))
+        Dim timer As Timer = Value("PauseActionTimer")
+        Assert.Equal("", Output(Sub() Tick("PauseActionTimer", 2)))
         Assert.True(timer.Enabled)
-        Assert.Contains("LockWorkStation", host.Output(Sub() host.Tick("PauseActionTimer")))
+        Assert.Contains("LockWorkStation", Output(Sub() Tick("PauseActionTimer")))
         Assert.False(timer.Enabled)
     End Sub
 
     <Fact>
     Public Sub NothingRunsWhenWorkHasBegun()
-        Dim form = host.Start()
+        Dim form = Start()
         form.CheckBoxLock.Checked = True
         form.TextBoxLockDelay.Text = "2"
         form.ButtonResetPause.PerformClick()
         form.ButtonResetWork.PerformClick()
-        Assert.DoesNotContain("user32", host.Output(Sub() host.Tick("PauseActionTimer", 2)))
-        Assert.False(DirectCast(host.Value("PauseActionTimer"), Timer).Enabled)
+        Assert.DoesNotContain("user32", Output(Sub() Tick("PauseActionTimer", 2)))
+        Assert.False(DirectCast(Value("PauseActionTimer"), Timer).Enabled)
     End Sub
 
     <Fact>
     Public Sub LockAndScreenSaverExcludeEachOther()
-        Dim form = host.Start()
+        Dim form = Start()
         form.CheckBoxLock.Checked = True
         Assert.True(form.TextBoxLockDelay.Enabled)
         form.CheckBoxScreenSaver.Checked = True
@@ -38,9 +37,5 @@ Public Class PauseActionTests
         Assert.False(form.CheckBoxScreenSaver.Checked)
         form.CheckBoxLock.Checked = False
         Assert.False(form.TextBoxLockDelay.Enabled)
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        host.Dispose()
     End Sub
 End Class

@@ -1,10 +1,9 @@
 Public Class SettingsPanelTests
-    Implements IDisposable
-    ReadOnly host As New FormHost
+    Inherits FormHost
 
     <Fact>
     Public Sub ArrowButtonFoldsAndOpensAndTheStateIsKept()
-        Dim form = host.Start()
+        Dim form = Start()
         Dim firstHeight = form.Height
         form.ButtonSettings.PerformClick()
         Assert.Equal("↓", form.ButtonSettings.Text)
@@ -18,23 +17,19 @@ Public Class SettingsPanelTests
         Assert.True(form.LinkLabelDonate.Enabled)
 
         form.ButtonSettings.PerformClick()
-        form = host.Restart()
+        form = Restart()
         Assert.Equal("↓", form.ButtonSettings.Text)
         Assert.False(form.GroupBoxWork.Enabled)
     End Sub
 
     <Fact>
     Public Sub CtrlAltTogglesButNotWithShift()
-        Dim form = host.Start()
-        FormHost.Raise(form, "OnKeyDown", New KeyEventArgs(Keys.Menu Or Keys.Control Or Keys.Alt))
+        Dim form = Start()
+        Raise(form, "OnKeyDown", New KeyEventArgs(Keys.Menu Or Keys.Control Or Keys.Alt))
         Assert.Equal("↓", form.ButtonSettings.Text)
-        FormHost.Raise(form, "OnKeyDown", New KeyEventArgs(Keys.Menu Or Keys.Control Or Keys.Alt Or Keys.Shift))
+        Raise(form, "OnKeyDown", New KeyEventArgs(Keys.Menu Or Keys.Control Or Keys.Alt Or Keys.Shift))
         Assert.Equal("↓", form.ButtonSettings.Text)
-        FormHost.Raise(form, "OnKeyDown", New KeyEventArgs(Keys.Menu Or Keys.Control Or Keys.Alt))
+        Raise(form, "OnKeyDown", New KeyEventArgs(Keys.Menu Or Keys.Control Or Keys.Alt))
         Assert.Equal("↑", form.ButtonSettings.Text)
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        host.Dispose()
     End Sub
 End Class

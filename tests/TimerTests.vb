@@ -1,17 +1,16 @@
 Public Class TimerTests
-    Implements IDisposable
-    ReadOnly host As New FormHost
+    Inherits FormHost
     Const Off = "Easy Work Timer"
 
     Private ReadOnly Property Running(name As String) As Boolean
         Get
-            Return DirectCast(host.Value(name), Timer).Enabled
+            Return DirectCast(Value(name), Timer).Enabled
         End Get
     End Property
 
     <Fact>
     Public Sub OffAndOnAgainSwitchingFromADisabledPeriod()
-        Dim form = host.Start()
+        Dim form = Start()
         form.RadioButtonOff.PerformClick()
         Assert.Equal(Off, form.Text)
         Assert.False(Running("MainTimer"))
@@ -27,35 +26,35 @@ Public Class TimerTests
 
     <Fact>
     Public Sub EachTickTakesAMinuteAndZeroSwitchesWithTheChosenSound()
-        Dim form = host.Start()
-        host.Tick("MainTimer")
+        Dim form = Start()
+        Tick("MainTimer")
         Assert.Equal("39' Work  -  Easy Timer", form.Text)
         form.CheckBoxPauseSound.Checked = True
         form.ComboBoxPauseTimes.SelectedIndex = 2
         form.ComboBoxPauseDelay.SelectedIndex = 1
-        FormHost.Enter(form.TextBoxWork, "1")
-        host.Tick("MainTimer")
+        Enter(form.TextBoxWork, "1")
+        Tick("MainTimer")
         Assert.Equal("5' Pause  -  Easy Timer", form.Text)
         Assert.True(Running("SoundRepTimer"))
-        Assert.Equal(2000, DirectCast(host.Value("SoundRepTimer"), Timer).Interval)
-        host.Tick("SoundRepTimer", 2)
+        Assert.Equal(2000, DirectCast(Value("SoundRepTimer"), Timer).Interval)
+        Tick("SoundRepTimer", 2)
         Assert.True(Running("SoundRepTimer"))
-        host.Tick("SoundRepTimer")
+        Tick("SoundRepTimer")
         Assert.False(Running("SoundRepTimer"))
-        host.Tick("MainTimer", 5)
+        Tick("MainTimer", 5)
         Assert.Equal("1' Work  -  Easy Timer", form.Text)
     End Sub
 
     <Fact>
     Public Sub EveryNCyclesTheNthPauseIsTheLongOne()
-        Dim form = host.Start()
+        Dim form = Start()
         form.TextBoxPause.Text = "1"
         form.TextBoxAlterPause.Text = "3"
-        FormHost.Enter(form.TextBoxCycles, "2")
-        FormHost.Enter(form.TextBoxWork, "1")
+        Enter(form.TextBoxCycles, "2")
+        Enter(form.TextBoxWork, "1")
         Dim captions As New List(Of String)
         For i = 1 To 6
-            host.Tick("MainTimer")
+            Tick("MainTimer")
             captions.Add(form.Text.Split(" "c)(0) & form.Text.Split(" "c)(1))
         Next
         Assert.Equal({"1'Pause", "1'Work", "3'Pause", "2'Pause", "1'Pause", "1'Work"}, captions)
@@ -63,10 +62,10 @@ Public Class TimerTests
 
     <Fact>
     Public Sub WithoutRepeatTheRunStopsAfterThePause()
-        Dim form = host.Start()
+        Dim form = Start()
         form.CheckBoxRepeat.Checked = False
-        FormHost.Enter(form.TextBoxPause, "1")
-        host.Tick("MainTimer")
+        Enter(form.TextBoxPause, "1")
+        Tick("MainTimer")
         Assert.True(form.RadioButtonOff.Checked)
         Assert.Equal(Off, form.Text)
         Assert.False(Running("MainTimer"))
@@ -74,25 +73,25 @@ Public Class TimerTests
 
     <Fact>
     Public Sub WithoutPauseWorkFollowsWork()
-        Dim form = host.Start()
+        Dim form = Start()
         form.CheckBoxPause.Checked = False
-        FormHost.Enter(form.TextBoxWork, "2")
-        host.Tick("MainTimer", 2)
+        Enter(form.TextBoxWork, "2")
+        Tick("MainTimer", 2)
         Assert.Equal("2' Work  -  Easy Timer", form.Text)
     End Sub
 
     <Fact>
     Public Sub WButtonStartsWorkShiftTheShortOneCtrlTheDefaults()
-        Dim form = host.Start()
+        Dim form = Start()
         form.ButtonResetPause.PerformClick()
         form.ButtonResetWork.PerformClick()
         Assert.Equal("40' Work  -  Easy Timer", form.Text)
-        host.Holding("shift", Sub() form.ButtonResetWork.PerformClick())
+        Holding("shift", Sub() form.ButtonResetWork.PerformClick())
         Assert.Equal("5' Work  -  Easy Timer", form.Text)
         form.TextBoxWork.Text = "25"
         form.CheckBoxRepeat.Checked = False
         form.RadioButtonOff.PerformClick()
-        host.Holding("ctrl", Sub() form.ButtonResetWork.PerformClick())
+        Holding("ctrl", Sub() form.ButtonResetWork.PerformClick())
         Assert.Equal("40", form.TextBoxWork.Text)
         Assert.True(form.CheckBoxRepeat.Checked)
         Assert.Equal("40' Work  -  Easy Timer", form.Text)
@@ -100,25 +99,25 @@ Public Class TimerTests
 
     <Fact>
     Public Sub PButtonStartsAPauseShiftTheAlternativeOneRestartingTheCycles()
-        Dim form = host.Start()
+        Dim form = Start()
         form.ButtonResetPause.PerformClick()
         Assert.Equal("5' Pause  -  Easy Timer", form.Text)
-        Assert.Equal(4, host.Value("curCycle"))
-        host.Holding("shift", Sub() form.ButtonResetPause.PerformClick())
+        Assert.Equal(4, Value("curCycle"))
+        Holding("shift", Sub() form.ButtonResetPause.PerformClick())
         Assert.Equal("10' Pause  -  Easy Timer", form.Text)
-        Assert.Equal(1, host.Value("curCycle"))
+        Assert.Equal(1, Value("curCycle"))
     End Sub
 
     <Fact>
     Public Sub EnterAppliesABoxAtOnce()
-        Dim form = host.Start()
-        FormHost.Enter(form.TextBoxPause, "7")
+        Dim form = Start()
+        Enter(form.TextBoxPause, "7")
         Assert.Equal("7' Pause  -  Easy Timer", form.Text)
-        FormHost.Enter(form.TextBoxWork, "30")
+        Enter(form.TextBoxWork, "30")
         Assert.Equal("30' Work  -  Easy Timer", form.Text)
-        host.SetValue("curCycle", 1)
-        FormHost.Enter(form.TextBoxCycles, "6")
-        Assert.Equal(6, host.Value("curCycle"))
+        SetValue("curCycle", 1)
+        Enter(form.TextBoxCycles, "6")
+        Assert.Equal(6, Value("curCycle"))
         Assert.Equal("30' Work  -  Easy Timer", form.Text)
     End Sub
 
@@ -130,49 +129,49 @@ Public Class TimerTests
     <InlineData("TextBoxWork", "12abc", "12")>
     <InlineData("TextBoxCycles", "1", "2")>
     Public Sub LeavingABoxNormalizesIt(box As String, typed As String, kept As String)
-        Dim form = host.Start()
+        Dim form = Start()
         Dim b As TextBox = form.Controls.Find(box, True).Single()
         b.Text = typed
-        FormHost.Raise(b, "OnLeave")
+        Raise(b, "OnLeave")
         Assert.Equal(kept, b.Text)
     End Sub
 
     <Fact>
     Public Sub WhileOffEditingTheCurrentPeriodChangesTheCaption()
-        Dim form = host.Start()
+        Dim form = Start()
         form.RadioButtonOff.PerformClick()
         form.TextBoxPause.Text = "9"
-        FormHost.Raise(form.TextBoxPause, "OnLeave")
+        Raise(form.TextBoxPause, "OnLeave")
         Assert.Equal(Off, form.Text)
         form.TextBoxWork.Text = "25"
-        FormHost.Raise(form.TextBoxWork, "OnLeave")
+        Raise(form.TextBoxWork, "OnLeave")
         Assert.Equal("25' Work  -  Easy Timer", form.Text)
         Assert.False(Running("MainTimer"))
     End Sub
 
     <Fact>
     Public Sub WhileOffClosingASoundComboPreviewsIt()
-        Dim form = host.Start()
+        Dim form = Start()
         form.CheckBoxWorkSound.Checked = True
         form.ComboBoxWorkTimes.SelectedIndex = 1
-        FormHost.Raise(form.ComboBoxWorkTimes, "OnDropDownClosed")
+        Raise(form.ComboBoxWorkTimes, "OnDropDownClosed")
         Assert.False(Running("SoundRepTimer"))
         form.RadioButtonOff.PerformClick()
         form.ComboBoxWorkType.SelectedIndex = 2
-        FormHost.Raise(form.ComboBoxWorkType, "OnDropDownClosed")
-        Assert.Equal(2, host.Value("soundIndex"))
+        Raise(form.ComboBoxWorkType, "OnDropDownClosed")
+        Assert.Equal(2, Value("soundIndex"))
         Assert.False(Running("SoundRepTimer"))
         form.ComboBoxWorkDelay.SelectedIndex = 2
-        FormHost.Raise(form.ComboBoxWorkDelay, "OnDropDownClosed")
+        Raise(form.ComboBoxWorkDelay, "OnDropDownClosed")
         Assert.True(Running("SoundRepTimer"))
-        Assert.Equal(3000, DirectCast(host.Value("SoundRepTimer"), Timer).Interval)
-        host.Tick("SoundRepTimer")
+        Assert.Equal(3000, DirectCast(Value("SoundRepTimer"), Timer).Interval)
+        Tick("SoundRepTimer")
         Assert.False(Running("SoundRepTimer"))
     End Sub
 
     <Fact>
     Public Sub OptionRules()
-        Dim form = host.Start()
+        Dim form = Start()
         form.CheckBoxWork.Checked = False
         Assert.True(form.CheckBoxPause.Checked)
         Assert.False(form.ButtonResetWork.Enabled)
@@ -192,9 +191,5 @@ Public Class TimerTests
         form.CheckBoxWorkSound.Checked = True
         Assert.True(form.ComboBoxWorkType.Enabled)
         Assert.True(form.ComboBoxWorkDelay.Enabled)
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        host.Dispose()
     End Sub
 End Class
