@@ -76,7 +76,9 @@ Public Class TimerTests
         Dim form = Start()
         form.CheckBoxPause.Checked = False
         Enter(form.TextBoxWork, "2")
-        Tick("MainTimer", 2)
+        Tick("MainTimer")
+        Assert.Equal("1' Work  -  Easy Timer", form.Text)
+        Tick("MainTimer")
         Assert.Equal("2' Work  -  Easy Timer", form.Text)
     End Sub
 
