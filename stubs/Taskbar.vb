@@ -6,9 +6,7 @@ Namespace Global.Microsoft.WindowsAPICodePack.Taskbar
 
     Public Enum TaskbarProgressBarState
         NoProgress = 0
-        Indeterminate = 1
         Normal = 2
-        [Error] = 4
         Paused = 8
     End Enum
 

@@ -31,9 +31,9 @@ Public Class FormHost
     End Function
 
     ''' <summary>Closes the form as the user does (settings are written) and starts it again.</summary>
-    Public Function Restart(ParamArray args As String()) As TimerDuo.Form1
+    Public Function Restart() As TimerDuo.Form1
         Form.Close()
-        Return Start(args)
+        Return Start()
     End Function
 
     ''' <summary>The settings file that the form wrote under appdata.</summary>
