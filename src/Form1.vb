@@ -352,7 +352,8 @@ Public Class Form1
 #Region "load/close"
 
     ''' <summary>
-    ''' Step order matters. The combos are filled before settingUp because readSettings sets their
+    ''' Step order matters. isWin7 is set before the combos are filled, because FillOptsCombos adds
+    ''' the Beep item by it. The combos are filled before settingUp because readSettings sets their
     ''' SelectedIndex. The enabled states are synced after the values are loaded. Culture comes
     ''' before the language combo is filled, because appIdiom is set by localizeApplication.
     ''' </summary>
@@ -362,6 +363,8 @@ Public Class Form1
         ' load user settings
         ' localize app
         ' load user Settings
+        ' no WIN7 issues. effective only for Win7
+        isWin7 = OSVer.CompareTo(Win8ver) < 0
         FillOptsCombos()
         ' Reads the settings file, or applies DefaultSettings when the file is missing or
         ' unreadable.
@@ -391,9 +394,6 @@ Public Class Form1
         ' appIdiom must be one of IdiomsCulturesNames.Keys for this to select an item.
         ComboIdiomsList.SelectedItem = appIdiom
 
-
-        ' no WIN7 issues. effective only for Win7
-        isWin7 = OSVer.CompareTo(Win8ver) < 0
 
         ' check if TaskbarManager can be used
         If TaskbarManager.IsPlatformSupported Then

@@ -87,6 +87,19 @@ Public Class DesktopTests
         Assert.Equal("25", Start().TextBoxWork.Text)
     End Sub
 
+    <Fact>
+    Public Sub OnWindows7TheSavedBeepTypesAreReadBack()
+        Start().Close()
+        SetSetting("[TextBoxWork]", "25")
+        SetSetting("[ComboBoxWorkType]", "3")
+        SetSetting("[ComboBoxPauseType]", "3")
+        OSVersion = New Version(6, 1)
+        Dim form = Start()
+        Assert.Equal("25", form.TextBoxWork.Text)
+        Assert.Equal("Beep", form.ComboBoxWorkType.Text)
+        Assert.Equal("Beep", form.ComboBoxPauseType.Text)
+    End Sub
+
     <Theory>
     <InlineData("[EasyWorkTimer]", "0.9")>
     <InlineData("[ShowSettings]", Nothing)>

@@ -14,6 +14,8 @@ Public Class FormHost
     Const Flags As BindingFlags = BindingFlags.Instance Or BindingFlags.Public Or BindingFlags.NonPublic
     Public ReadOnly AppData As String = Path.Combine(Path.GetTempPath(), "timerduo-" & Path.GetRandomFileName())
     Public Form As TimerDuo.Form1
+    ''' <summary>When set, the Windows version that the form reads at its start.</summary>
+    Public OSVersion As Version
 
     Public Sub New()
         Directory.CreateDirectory(AppData)
@@ -25,6 +27,7 @@ Public Class FormHost
         app.GetType().GetProperty("InternalCommandLine", Flags).SetValue(app, New ObjectModel.ReadOnlyCollection(Of String)(args))
         app.GetType().GetMethod("OnCreateMainForm", Flags).Invoke(app, Nothing)
         Form = app.GetType().GetProperty("MainForm", Flags).GetValue(app)
+        If OSVersion IsNot Nothing Then SetValue("OSVer", OSVersion)
         Form.Show()
         Application.DoEvents()
         Return Form
