@@ -519,10 +519,10 @@ Public Class Form1
         ' Binary LOGFONT blob. If the value is missing, Nothing is returned and the next line
         ' throws. The caller ignores that.
         userIconFontByt = Registry.GetValue(userWindowsMetricsRegistryKey, "IconFont", Nothing)
-        Dim bptrst As New LOGFONT
+        Dim iconLogFont As New LOGFONT
         ' lfWeight is the fifth 4-byte field, at byte offset 4 * 4 = 16.
-        bptrst.lfWeight = BitConverter.ToInt32(userIconFontByt, 16)
-        Me.userIconFontIsBold = (bptrst.lfWeight = FW_BOLD)
+        iconLogFont.lfWeight = BitConverter.ToInt32(userIconFontByt, 16)
+        Me.userIconFontIsBold = (iconLogFont.lfWeight = FW_BOLD)
         Me.CheckBoxIconFontIsBold.Checked = Me.userIconFontIsBold
     End Sub
 
@@ -550,11 +550,11 @@ Public Class Form1
     ' get user Run-at-startup registry value "HKEY_CURRENT_USER\Software\Microsoft\Windows\CurrentVersion\Run" 
     Private Sub getUserRunAtStartup()
         ' A missing value comes back as "" and counts as not running at startup.
-        Dim rd As String = Registry.GetValue(HKCUser & RunAtStartupRegistryKey, progName, CStr(""))
+        Dim runValue As String = Registry.GetValue(HKCUser & RunAtStartupRegistryKey, progName, CStr(""))
 
         ' Only an exact match counts, ignoring case: quoted executable path, one space,
         ' /minimized. A value pointing to another path reads as off.
-        Me.userRunAtStartup = (LCase(rd) = LCase("""" & Application.ExecutablePath & """ " & minimizedArg))
+        Me.userRunAtStartup = (LCase(runValue) = LCase("""" & Application.ExecutablePath & """ " & minimizedArg))
         Me.CheckBoxRunAtStartup.Checked = Me.userRunAtStartup
     End Sub
 
@@ -567,9 +567,9 @@ Public Class Form1
                 Registry.SetValue(HKCUser & RunAtStartupRegistryKey, progName, """" & Application.ExecutablePath & """ " & minimizedArg)
             Else
                 ' Opened writable, because DeleteValue needs write access.
-                Dim regKey2 As Microsoft.Win32.RegistryKey = Registry.CurrentUser.OpenSubKey(RunAtStartupRegistryKey, True)
-                regKey2.DeleteValue(progName)
-                regKey2.Close()
+                Dim runKey As Microsoft.Win32.RegistryKey = Registry.CurrentUser.OpenSubKey(RunAtStartupRegistryKey, True)
+                runKey.DeleteValue(progName)
+                runKey.Close()
             End If
         End If
 
@@ -1218,9 +1218,9 @@ Public Class Form1
                 reloadAppLocalization(appCultureName, refresh)
             Else
                 ' e.g. "pt-AO" gives "pt", which maps to Português, which becomes "pt-PT".
-                Dim ncna As String = newCultureName.Split("-")(0)
-                If NeutralCulturesNamesIdioms.ContainsKey(ncna) Then
-                    appIdiom = NeutralCulturesNamesIdioms(ncna)
+                Dim neutralCultureName As String = newCultureName.Split("-")(0)
+                If NeutralCulturesNamesIdioms.ContainsKey(neutralCultureName) Then
+                    appIdiom = NeutralCulturesNamesIdioms(neutralCultureName)
                     appCultureName = IdiomsCulturesNames(appIdiom)
                     reloadAppLocalization(appCultureName, refresh)
                 Else
@@ -2057,9 +2057,9 @@ Public Class Form1
     ''' Each time this runs with the option checked, the cycle count restarts from TextBoxCycles.
     ''' </summary>
     Private Sub CheckBoxAlterPause_CheckedChanged(sender As Object, e As EventArgs) Handles CheckBoxAlterPause.CheckedChanged
-        Dim statePendConf As Boolean = Me.CheckBoxPause.Checked And Me.CheckBoxAlterPause.Checked And Me.CheckBoxRepeat.Checked
-        TextBoxCycles.Enabled = statePendConf
-        TextBoxAlterPause.Enabled = statePendConf
+        Dim stateAlterPause As Boolean = Me.CheckBoxPause.Checked And Me.CheckBoxAlterPause.Checked And Me.CheckBoxRepeat.Checked
+        TextBoxCycles.Enabled = stateAlterPause
+        TextBoxAlterPause.Enabled = stateAlterPause
         If CheckBoxAlterPause.Checked Then curCycle = TextBoxCycles.Text
     End Sub
 
