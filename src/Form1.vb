@@ -550,7 +550,7 @@ Public Class Form1
     ' get user Run-at-startup registry value "HKEY_CURRENT_USER\Software\Microsoft\Windows\CurrentVersion\Run" 
     Private Sub getUserRunAtStartup()
         ' A missing value comes back as "" and counts as not running at startup.
-        Dim runValue As String = Registry.GetValue(HKCUser & RunAtStartupRegistryKey, progName, CStr(""))
+        Dim runValue As String = Registry.GetValue(HKCUser & RunAtStartupRegistryKey, progName, "")
 
         ' Only an exact match counts, ignoring case: quoted executable path, one space,
         ' /minimized. A value pointing to another path reads as off.
@@ -902,14 +902,6 @@ Public Class Form1
     ''' </summary>
     Private Sub FillOptsCombos()
         ' Combos Choices
-        Dim ttUcInformation As String = Me.ttUcInformation
-        Dim ttUcWarning As String = Me.ttUcWarning
-        Dim ttUcCritical As String = Me.ttUcCritical
-        Dim ttUcBeep As String = Me.ttUcBeep
-        Dim ttLcTime As String = Me.ttLcTime
-        Dim ttLcTimes As String = Me.ttLcTimes
-        Dim ttLcSec As String = Me.ttLcSec
-        Dim ttLcSecs As String = Me.ttLcSecs
 
         With ComboBoxWorkType
             ' -1 when the combo is empty. Assigning -1 back leaves it unselected.
@@ -1267,7 +1259,6 @@ Public Class Form1
     ''' </summary>
     Private Sub updateLinksLocalization()
         Dim uSvTrue As String
-        Dim uDoTrue As String
 
         ' abc must run on the stored strings every time. They are never kept decoded in uSv or
         ' uDoSuf.
@@ -1280,9 +1271,6 @@ Public Class Form1
             uSvTrue = uSvTrue & "/" & lng
             uDoTrue = uSvTrue & abc(uDoSuf)
         End If
-
-        ' The local uDoTrue shadows the field. This line copies it out.
-        Me.uDoTrue = uDoTrue
 
         Me.LinkLabelHome.Links(0).LinkData = uSvTrue
         Me.LinkLabelDonate.Links(0).LinkData = Me.uDoTrue
@@ -2032,7 +2020,6 @@ Public Class Form1
     ''' </summary>
     Private Sub CheckBoxRepeat_CheckedChanged(sender As Object, e As EventArgs) Handles CheckBoxRepeat.CheckedChanged
         Dim stateR As Boolean = Me.CheckBoxRepeat.Checked And Me.CheckBoxPause.Checked
-        CheckBoxAlterPause.Enabled = stateR
         CheckBoxAlterPause.Enabled = stateR
         Label1AlterPause.Enabled = stateR
         Label2AlterPause.Enabled = stateR

@@ -9,63 +9,34 @@ Partial Public Class Form1
     ''' </summary>
     Friend Sub localizeTextsDesigner()
 
-        ' Each local shadows the field of the same name. The Me. assignments below are what update
-        ' the form.
-        Dim ttdUcTimer As String = My.Resources.WorldTexts.wttdUcTimer
-        Dim ttdUc_Repeat As String = My.Resources.WorldTexts.wttdUc_Repeat
-        Dim ttdUc_On As String = My.Resources.WorldTexts.wttdUc_On
-        Dim ttdUc_Off As String = My.Resources.WorldTexts.wttdUc_Off
-        Dim ttdUcWor_kTimeOptions As String = My.Resources.WorldTexts.wttdUcWor_kTimeOptions
-        Dim ttdLcMin As String = My.Resources.WorldTexts.wttdLcMin
-        Dim ttdUc_Message As String = My.Resources.WorldTexts.wttdUc_Message
-        Dim ttdUc_Sound As String = My.Resources.WorldTexts.wttdUc_Sound
-        Dim ttdUcSetMinutEnterToStart As String = My.Resources.WorldTexts.wttdUcSetMinutEnterToStart
-        Dim ttdUc_LockSessiOnPause As String = My.Resources.WorldTexts.wttdUc_LockSessiOnPause
-        Dim ttdUcStartS_creSaverOnPauseWin7 As String = My.Resources.WorldTexts.wttdUcStartS_creSaverOnPauseWin7
-        Dim ttdUcP_auseTimeOptions As String = My.Resources.WorldTexts.wttdUcP_auseTimeOptions
-        Dim ttdLcIn As String = My.Resources.WorldTexts.wttdLcIn
-        Dim ttdLcSec As String = My.Resources.WorldTexts.wttdLcSec
-        Dim ttdLcCyclesAPauseOf As String = My.Resources.WorldTexts.wttdLcCyclesAPauseOf
-        Dim ttdUc_Every As String = My.Resources.WorldTexts.wttdUc_Every
-        Dim ttdUcRestart As String = My.Resources.WorldTexts.wttdUcRestart
-        Dim ttdUc_P As String = My.Resources.WorldTexts.wttdUc_P
-        Dim ttdUc_W As String = My.Resources.WorldTexts.wttdUc_W
-        Dim ttdUcMi_nimizeToTaskbNotifArea As String = My.Resources.WorldTexts.wttdUcMi_nimizeToTaskbNotifArea
-        Dim ttdUcDonate As String = My.Resources.WorldTexts.wttdUcDonate
-        Dim ttdUc_UseTaskbMessages As String = My.Resources.WorldTexts.wttdUc_UseTaskbMessages
-        Dim ttdUcShowProgrOn_Taskbar As String = My.Resources.WorldTexts.wttdUcShowProgrOn_Taskbar
-        Dim ttdUcRelaxYourVisioUsing_BoldInExplorer As String = My.Resources.WorldTexts.wttdUcRelaxYourVisioUsing_BoldInExplorer
-        Dim ttdUcSessionRestaNeeded As String = My.Resources.WorldTexts.wttdUcSessionRestaNeeded
-        Dim ttdUcRunAtSess_Start As String = My.Resources.WorldTexts.wttdUcRunAtSess_Start
-
         ' Only the fields change here. The controls keep their old text until reloadTextsDesigner
         ' runs.
-        Me.ttdUcTimer = ttdUcTimer
-        Me.ttdUc_Repeat = ttdUc_Repeat
-        Me.ttdUc_On = ttdUc_On
-        Me.ttdUc_Off = ttdUc_Off
-        Me.ttdUcWor_kTimeOptions = ttdUcWor_kTimeOptions
-        Me.ttdLcMin = ttdLcMin
-        Me.ttdUc_Message = ttdUc_Message
-        Me.ttdUc_Sound = ttdUc_Sound
-        Me.ttdUcSetMinutEnterToStart = ttdUcSetMinutEnterToStart
-        Me.ttdUc_LockSessiOnPause = ttdUc_LockSessiOnPause
-        Me.ttdUcStartS_creSaverOnPauseWin7 = ttdUcStartS_creSaverOnPauseWin7
-        Me.ttdUcP_auseTimeOptions = ttdUcP_auseTimeOptions
-        Me.ttdLcIn = ttdLcIn
-        Me.ttdLcSec = ttdLcSec
-        Me.ttdLcCyclesAPauseOf = ttdLcCyclesAPauseOf
-        Me.ttdUc_Every = ttdUc_Every
-        Me.ttdUcRestart = ttdUcRestart
-        Me.ttdUc_P = ttdUc_P
-        Me.ttdUc_W = ttdUc_W
-        Me.ttdUcMi_nimizeToTaskbNotifArea = ttdUcMi_nimizeToTaskbNotifArea
-        Me.ttdUcDonate = ttdUcDonate
-        Me.ttdUc_UseTaskbMessages = ttdUc_UseTaskbMessages
-        Me.ttdUcShowProgrOn_Taskbar = ttdUcShowProgrOn_Taskbar
-        Me.ttdUcRelaxYourVisioUsing_BoldInExplorer = ttdUcRelaxYourVisioUsing_BoldInExplorer
-        Me.ttdUcSessionRestaNeeded = ttdUcSessionRestaNeeded
-        Me.ttdUcRunAtSess_Start = ttdUcRunAtSess_Start
+        Me.ttdUcTimer = My.Resources.WorldTexts.wttdUcTimer
+        Me.ttdUc_Repeat = My.Resources.WorldTexts.wttdUc_Repeat
+        Me.ttdUc_On = My.Resources.WorldTexts.wttdUc_On
+        Me.ttdUc_Off = My.Resources.WorldTexts.wttdUc_Off
+        Me.ttdUcWor_kTimeOptions = My.Resources.WorldTexts.wttdUcWor_kTimeOptions
+        Me.ttdLcMin = My.Resources.WorldTexts.wttdLcMin
+        Me.ttdUc_Message = My.Resources.WorldTexts.wttdUc_Message
+        Me.ttdUc_Sound = My.Resources.WorldTexts.wttdUc_Sound
+        Me.ttdUcSetMinutEnterToStart = My.Resources.WorldTexts.wttdUcSetMinutEnterToStart
+        Me.ttdUc_LockSessiOnPause = My.Resources.WorldTexts.wttdUc_LockSessiOnPause
+        Me.ttdUcStartS_creSaverOnPauseWin7 = My.Resources.WorldTexts.wttdUcStartS_creSaverOnPauseWin7
+        Me.ttdUcP_auseTimeOptions = My.Resources.WorldTexts.wttdUcP_auseTimeOptions
+        Me.ttdLcIn = My.Resources.WorldTexts.wttdLcIn
+        Me.ttdLcSec = My.Resources.WorldTexts.wttdLcSec
+        Me.ttdLcCyclesAPauseOf = My.Resources.WorldTexts.wttdLcCyclesAPauseOf
+        Me.ttdUc_Every = My.Resources.WorldTexts.wttdUc_Every
+        Me.ttdUcRestart = My.Resources.WorldTexts.wttdUcRestart
+        Me.ttdUc_P = My.Resources.WorldTexts.wttdUc_P
+        Me.ttdUc_W = My.Resources.WorldTexts.wttdUc_W
+        Me.ttdUcMi_nimizeToTaskbNotifArea = My.Resources.WorldTexts.wttdUcMi_nimizeToTaskbNotifArea
+        Me.ttdUcDonate = My.Resources.WorldTexts.wttdUcDonate
+        Me.ttdUc_UseTaskbMessages = My.Resources.WorldTexts.wttdUc_UseTaskbMessages
+        Me.ttdUcShowProgrOn_Taskbar = My.Resources.WorldTexts.wttdUcShowProgrOn_Taskbar
+        Me.ttdUcRelaxYourVisioUsing_BoldInExplorer = My.Resources.WorldTexts.wttdUcRelaxYourVisioUsing_BoldInExplorer
+        Me.ttdUcSessionRestaNeeded = My.Resources.WorldTexts.wttdUcSessionRestaNeeded
+        Me.ttdUcRunAtSess_Start = My.Resources.WorldTexts.wttdUcRunAtSess_Start
     End Sub
 
 #End Region
@@ -77,62 +48,24 @@ Partial Public Class Form1
 
         ' Translation Strings
 
-        Dim ttUcAlt As String = My.Resources.WorldTexts.wttUcAlt
         ' Every WorldTexts entry read here must exist in the neutral resources, because lookups
         ' for listed cultures fall back to them.
-        Dim ttUcShift As String = My.Resources.WorldTexts.wttUcShift
-        Dim ttUcCtrl As String = My.Resources.WorldTexts.wttUcCtrl
-        Dim ttUcClick As String = My.Resources.WorldTexts.wttUcClick
-        Dim ttUcEasyTimer As String = My.Resources.WorldTexts.wttUcEasyTimer
-        Dim ttUcWorkTime As String = My.Resources.WorldTexts.wttUcWorkTime
-        Dim ttUcPauseTime As String = My.Resources.WorldTexts.wttUcPauseTime
-        Dim ttUcHaveAGoodWork As String = My.Resources.WorldTexts.wttUcHaveAGoodWork
-        Dim ttUcDoSomeExerc As String = My.Resources.WorldTexts.wttUcDoSomeExerc
-
-        Dim ttUcRestartWorkTime As String = My.Resources.WorldTexts.wttUcRestartWorkTime
-        Dim ttUcJust As String = My.Resources.WorldTexts.wttUcJust
-        Dim ttUcStartAPauseTime As String = My.Resources.WorldTexts.wttUcStartAPauseTime
-        Dim ttUcPause As String = My.Resources.WorldTexts.wttUcPause
-        Dim ttUcRestartPauseTime As String = My.Resources.WorldTexts.wttUcRestartPauseTime
-        Dim ttUcStartAWorkTime As String = My.Resources.WorldTexts.wttUcStartAWorkTime
-        Dim ttUcTurnOff As String = My.Resources.WorldTexts.wttUcTurnOff
-        Dim ttUcTurnOn As String = My.Resources.WorldTexts.wttUcTurnOn
-        Dim ttUcStartJust As String = My.Resources.WorldTexts.wttUcStartJust
-        Dim ttLcOfWorkTime As String = My.Resources.WorldTexts.wttLcOfWorkTime
-        Dim ttUcResetAllDefauSettings As String = My.Resources.WorldTexts.wttUcResetAllDefauSettings
-        Dim ttUcStartTheAlterPause As String = My.Resources.WorldTexts.wttUcStartTheAlterPause
-        Dim ttUcOptions As String = My.Resources.WorldTexts.wttUcOptions
-
-        Dim ttUcInformation As String = My.Resources.WorldTexts.wttUcInformation
-        Dim ttUcWarning As String = My.Resources.WorldTexts.wttUcWarning
-        Dim ttUcCritical As String = My.Resources.WorldTexts.wttUcCritical
-        Dim ttUcBeep As String = My.Resources.WorldTexts.wttUcBeep
-        Dim ttLcTime As String = My.Resources.WorldTexts.wttLcTime
-        Dim ttLcTimes As String = My.Resources.WorldTexts.wttLcTimes
-        Dim ttLcSec As String = My.Resources.WorldTexts.wttLcSec
-        Dim ttLcSecs As String = My.Resources.WorldTexts.wttLcSecs
-
-        Dim ttUcWork_PauseTimesConcluded As String = My.Resources.WorldTexts.wttUcWork_PauseTimesConcluded
-        Dim ttUcWorkTimeConcluded As String = My.Resources.WorldTexts.wttUcWorkTimeConcluded
-        Dim ttUcPauseTimeConcluded As String = My.Resources.WorldTexts.wttUcPauseTimeConcluded
-
-        Dim ttUcWork As String = My.Resources.WorldTexts.wttUcWork
 
         ' Key and mouse names reach the tooltips only after updateTaskBarToolbar runs again.
-        kAlt = ttUcAlt
-        kShift = ttUcShift
-        kCtrl = ttUcCtrl
-        mClick = ttUcClick
+        kAlt = My.Resources.WorldTexts.wttUcAlt
+        kShift = My.Resources.WorldTexts.wttUcShift
+        kCtrl = My.Resources.WorldTexts.wttUcCtrl
+        mClick = My.Resources.WorldTexts.wttUcClick
         ' Kept untranslated. It is the Off caption that updateTaskbarProgress compares against,
         ' and the MsgBox title.
         progName = "Easy Work Timer"
-        progNameCompact = ttUcEasyTimer
+        progNameCompact = My.Resources.WorldTexts.wttUcEasyTimer
         'Messages strings(start of work / pause)
-        defaultWorkMsg = "- " & ttUcWorkTime & " -"
+        defaultWorkMsg = "- " & My.Resources.WorldTexts.wttUcWorkTime & " -"
         ' The "- " and " -" framing matches the English field defaults.
-        defaultPauseMsg = "- " & ttUcPauseTime & " -"
-        defaultWorkAdvice = ttUcHaveAGoodWork
-        defaultPauseAdvice = ttUcDoSomeExerc
+        defaultPauseMsg = "- " & My.Resources.WorldTexts.wttUcPauseTime & " -"
+        defaultWorkAdvice = My.Resources.WorldTexts.wttUcHaveAGoodWork
+        defaultPauseAdvice = My.Resources.WorldTexts.wttUcDoSomeExerc
 
         ' these are not to translate
         ' Idioms and their related cultures
@@ -165,36 +98,36 @@ Partial Public Class Form1
 
         ' The combos, tooltips and caption show the new texts only after FillOptsCombos,
         ' updateTaskBarToolbar and mainCaptionTextIcon run.
-        Me.ttUcRestartWorkTime = ttUcRestartWorkTime
-        Me.ttUcJust = ttUcJust
-        Me.ttUcStartAPauseTime = ttUcStartAPauseTime
-        Me.ttUcPause = ttUcPause
-        Me.ttUcRestartPauseTime = ttUcRestartPauseTime
-        Me.ttUcStartAWorkTime = ttUcStartAWorkTime
-        Me.ttUcTurnOff = ttUcTurnOff
-        Me.ttUcTurnOn = ttUcTurnOn
-        Me.ttUcStartJust = ttUcStartJust
-        Me.ttLcOfWorkTime = ttLcOfWorkTime
-        Me.ttUcResetAllDefauSettings = ttUcResetAllDefauSettings
-        Me.ttUcStartTheAlterPause = ttUcStartTheAlterPause
-        Me.ttUcOptions = ttUcOptions
+        Me.ttUcRestartWorkTime = My.Resources.WorldTexts.wttUcRestartWorkTime
+        Me.ttUcJust = My.Resources.WorldTexts.wttUcJust
+        Me.ttUcStartAPauseTime = My.Resources.WorldTexts.wttUcStartAPauseTime
+        Me.ttUcPause = My.Resources.WorldTexts.wttUcPause
+        Me.ttUcRestartPauseTime = My.Resources.WorldTexts.wttUcRestartPauseTime
+        Me.ttUcStartAWorkTime = My.Resources.WorldTexts.wttUcStartAWorkTime
+        Me.ttUcTurnOff = My.Resources.WorldTexts.wttUcTurnOff
+        Me.ttUcTurnOn = My.Resources.WorldTexts.wttUcTurnOn
+        Me.ttUcStartJust = My.Resources.WorldTexts.wttUcStartJust
+        Me.ttLcOfWorkTime = My.Resources.WorldTexts.wttLcOfWorkTime
+        Me.ttUcResetAllDefauSettings = My.Resources.WorldTexts.wttUcResetAllDefauSettings
+        Me.ttUcStartTheAlterPause = My.Resources.WorldTexts.wttUcStartTheAlterPause
+        Me.ttUcOptions = My.Resources.WorldTexts.wttUcOptions
 
-        Me.ttUcInformation = ttUcInformation
-        Me.ttUcWarning = ttUcWarning
-        Me.ttUcCritical = ttUcCritical
-        Me.ttUcBeep = ttUcBeep
-        Me.ttLcTime = ttLcTime
-        Me.ttLcTimes = ttLcTimes
-        Me.ttLcSec = ttLcSec
-        Me.ttLcSecs = ttLcSecs
+        Me.ttUcInformation = My.Resources.WorldTexts.wttUcInformation
+        Me.ttUcWarning = My.Resources.WorldTexts.wttUcWarning
+        Me.ttUcCritical = My.Resources.WorldTexts.wttUcCritical
+        Me.ttUcBeep = My.Resources.WorldTexts.wttUcBeep
+        Me.ttLcTime = My.Resources.WorldTexts.wttLcTime
+        Me.ttLcTimes = My.Resources.WorldTexts.wttLcTimes
+        Me.ttLcSec = My.Resources.WorldTexts.wttLcSec
+        Me.ttLcSecs = My.Resources.WorldTexts.wttLcSecs
 
-        Me.ttUcWork_PauseTimesConcluded = ttUcWork_PauseTimesConcluded
-        Me.ttUcWorkTimeConcluded = ttUcWorkTimeConcluded
-        Me.ttUcPauseTimeConcluded = ttUcPauseTimeConcluded
+        Me.ttUcWork_PauseTimesConcluded = My.Resources.WorldTexts.wttUcWork_PauseTimesConcluded
+        Me.ttUcWorkTimeConcluded = My.Resources.WorldTexts.wttUcWorkTimeConcluded
+        Me.ttUcPauseTimeConcluded = My.Resources.WorldTexts.wttUcPauseTimeConcluded
 
         ' Used by mainCaptionTextIcon. Pause mode uses ttUcPause, which also serves the toolbar
         ' tooltips.
-        Me.ttUcWork = ttUcWork
+        Me.ttUcWork = My.Resources.WorldTexts.wttUcWork
     End Sub
 
 #End Region
