@@ -1748,7 +1748,7 @@ Public Class Form1
     ' This sub starts the screensaver
     Private Sub StartScreensaver()
         ' Does nothing while the session is locked.
-        If Not sessionLocked Then SendMessage(GetDesktopWindow(), WM_SYSCOMMAND, New IntPtr(SC_SCREENSAVE), New IntPtr(0))
+        If Not sessionLocked Then SendMessage(GetDesktopWindow(), WM_SYSCOMMAND, New IntPtr(SC_SCREENSAVE), IntPtr.Zero)
     End Sub
 
     ' This sub stops the screensaver
